@@ -290,7 +290,7 @@ Public Class HMLocations
         End If
     End Sub
 
-    Private Sub GridFind_CellMouseClick(ByVal sender As Object, ByVal e As DataGridViewCellMouseEventArgs)
+    Private Sub GridFind_CellMouseClick(ByVal sender As Object, ByVal e As DataGridViewCellMouseEventArgs) Handles GridFind.CellMouseClick
         If GridFind.SelectedCells.Count > 0 Then
             GridFind.ContextMenuStrip = ContextMenuStrip1
         End If
@@ -310,7 +310,7 @@ Public Class HMLocations
         End If
     End Sub
 
-    Private Sub GridFind_KeyDown1(sender As Object, e As KeyEventArgs)
+    Private Sub GridFind_KeyDown1(sender As Object, e As KeyEventArgs) Handles GridFind.KeyDown
         If e.Modifiers = Keys.Control Then
             Select Case e.KeyCode
                 Case Keys.C
