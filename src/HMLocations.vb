@@ -20,6 +20,7 @@ Public Class HMLocations
 
         Select Case keyPressed
             Case Keys.Enter
+                If Me.ActiveControl Is Nothing Then Return MyBase.ProcessCmdKey(msg, keyData)
                 Dim oWhatControl As String = Me.ActiveControl.GetType().Name.Trim().ToString().ToUpper()
 
                 If oWhatControl = "TextBox".ToUpper Then
@@ -206,7 +207,9 @@ Public Class HMLocations
     End Sub
 
     Private Sub FindNow()
-        hmlocacode.Text = 0
+        If CurRec = VariantType.Empty Then
+            hmlocacode.Text = 0
+        End If
         dtFindHelpData = HMWebAPIs.hmlocations_getdata(0, Trim(FindStr.Text))
         GridFind.DataSource = dtFindHelpData.DefaultView
         SetupGridFindView()

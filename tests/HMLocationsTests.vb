@@ -131,9 +131,11 @@ Public Class HMLocationsTests
     Public Sub Edit_ChangesTheChosenLocationAndAddsNoRow()
         Open("11")
         DoubleClickRow(1)
+        f.FindStr.Text = "m"
         f.cmdEdt.PerformClick()
         Assert.False(f.hmlocadesc.ReadOnly)
         f.hmlocadesc.Text = "Emergency Room"
+        f.Find_Now.PerformClick()
         f.cmdSav.PerformClick()
         Assert.Equal("Emergency Room", Sql("select hmlocadesc from hmlocations where hmlocacode=2"))
         Assert.Equal(3L, Sql("select count(*) from hmlocations"))
@@ -150,6 +152,17 @@ Public Class HMLocationsTests
         Assert.True(f.hmlocadesc.ReadOnly)
         Assert.False(f.cmdSav.Enabled)
         Assert.True(f.cmdNew.Enabled)
+    End Sub
+
+    <Fact>
+    Public Sub Enter_InATextBoxIsTakenAndWithNothingFocusedLeavesTheScreenOpen()
+        Open("11")
+        Dim processCmdKey = GetType(HMLocations).GetMethod("ProcessCmdKey", BindingFlags.NonPublic Or BindingFlags.Instance)
+        Dim args As Object() = {Message.Create(f.Handle, &H100, New IntPtr(Keys.Enter), IntPtr.Zero), Keys.Enter}
+        f.ActiveControl = Nothing
+        Assert.False(processCmdKey.Invoke(f, args))
+        f.ActiveControl = f.FindStr
+        Assert.True(processCmdKey.Invoke(f, args))
     End Sub
 
     <Fact>
