@@ -313,7 +313,7 @@ Public Class HMLocations
         End If
     End Sub
 
-    Private Sub GridFind_KeyDown1(sender As Object, e As KeyEventArgs) Handles GridFind.KeyDown
+    Private Sub GridFind_KeyDown(sender As Object, e As KeyEventArgs) Handles GridFind.KeyDown
         If e.Modifiers = Keys.Control Then
             Select Case e.KeyCode
                 Case Keys.C
