@@ -21,7 +21,7 @@ Public Class HMLocations
         Select Case keyPressed
             Case Keys.Enter
                 If Me.ActiveControl Is Nothing Then Return MyBase.ProcessCmdKey(msg, keyData)
-                Dim oWhatControl As String = Me.ActiveControl.GetType().Name.Trim().ToString().ToUpper()
+                Dim oWhatControl As String = Me.ActiveControl.GetType().Name.Trim().ToUpper()
 
                 If oWhatControl = "TextBox".ToUpper Then
                     SendKeys.Send("{tab}")
@@ -144,7 +144,6 @@ Public Class HMLocations
 
     Private Sub cmdsav_Click(sender As Object, e As EventArgs) Handles cmdSav.Click
         Dim ActiInit As VariantType
-        Dim sTables As String()
 
         sIsErrors = 0
         If sIsErrors <= 0 And Len(Trim(hmlocadesc.Text)) <= 0 Then
@@ -308,7 +307,7 @@ Public Class HMLocations
             Try
                 Clipboard.SetDataObject(GridFind.GetClipboardContent())
             Catch ex As System.Runtime.InteropServices.ExternalException
-                MsgBox(ex.Message.ToString)
+                MsgBox(ex.Message)
             End Try
         End If
     End Sub
